@@ -146,7 +146,7 @@ Public Class Form1
                 End If
                 If enc = 1 Then
                     enc = 0
-                    Dim bytes() As Byte = System.Text.Encoding.Default.GetBytes(entrada)
+                    Dim bytes() As Byte = SerialPort1.Encoding.GetBytes(entrada)
                     ' Unrecognised data stays in entrada and the next line is appended to it.
                     ' Frames only match when entrada holds exactly one frame, and Timer2 clears it
                     ' before every poll.
