@@ -234,6 +234,8 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
                         Dim text = values(i).ToString()
                         Dim size = g.MeasureString(text, s.Font)
                         Dim place As New RectangleF(shown(i).X - size.Width / 2, shown(i).Y - size.Height - 4, size.Width, size.Height)
+                        ' Below the point where there is no room above it.
+                        If place.Top < 0 Then place.Y = shown(i).Y + 4
                         g.FillRectangle(labelBack, place)
                         g.DrawString(text, s.Font, label, place.Location)
                     Next
