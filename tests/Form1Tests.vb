@@ -1,8 +1,6 @@
 ' Drives Form1 as the program joins it: its own controls, and SerialPort1 on the app end of the
 ' serial line that tests/run makes. Each test plays the module on the other end, answering
 ' Form1's polls with the frames it wants handled.
-Imports System.IO.Ports
-Imports System.Threading
 
 Public Class Form1Tests
     Implements IDisposable

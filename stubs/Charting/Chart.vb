@@ -1,15 +1,9 @@
 ' Stand-in for the chart control of System.Windows.Forms.DataVisualization, which Mono implements
 ' only as NotImplementedException. It holds the members Form1 uses and paints each series plainly.
-Imports System.Collections
-Imports System.Collections.ObjectModel
-Imports System.ComponentModel
-Imports System.Drawing
-Imports System.Windows.Forms
 
 Namespace Global.System.Windows.Forms.DataVisualization.Charting
 
     Public Enum DateTimeIntervalType
-        Auto
         Number
     End Enum
 

@@ -6,7 +6,6 @@
 '   "L"+21 bytes+LF keeps the curve;     "D"+LF -> 'd' + those 21 bytes + LF
 ' It starts blank, with every byte 0.
 ' Usage: Module.exe PORT RPM TEMPERATURE NOX LAUNCH   (the inputs as 0 or 255)
-Imports System.IO.Ports
 
 Module Program
 
