@@ -59,8 +59,8 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
     End Class
 
     Public Class Axis
-        Public Property Minimum As Double = Double.NaN
-        Public Property Maximum As Double = Double.NaN
+        Public Property Minimum As Double
+        Public Property Maximum As Double
         Public Property Interval As Double
         Public Property IntervalType As DateTimeIntervalType
         Public Property IntervalOffsetType As DateTimeIntervalType
@@ -179,10 +179,11 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
 
         Private Sub PaintArea(g As Graphics, area As ChartArea)
             Dim inArea = Series.Where(Function(s) s.ChartArea = area.Name).ToList()
-            Dim xMin = If(Double.IsNaN(area.AxisX.Minimum), 0, area.AxisX.Minimum)
-            Dim xMax = If(Double.IsNaN(area.AxisX.Maximum), inArea.SelectMany(Function(s) s.Points).Select(Function(p) p.XValue).DefaultIfEmpty(1).Max() + 1, area.AxisX.Maximum)
-            Dim yMin = If(Double.IsNaN(area.AxisY.Minimum), 0, area.AxisY.Minimum)
-            Dim yMax = inArea.SelectMany(Function(s) s.Points).Select(Function(p) p.YValues(0)).DefaultIfEmpty(yMin).Max()
+            Dim points = inArea.SelectMany(Function(s) s.Points).ToList()
+            Dim xMin = area.AxisX.Minimum
+            Dim xMax = area.AxisX.Maximum
+            Dim yMin = area.AxisY.Minimum
+            Dim yMax = points.Select(Function(p) p.YValues(0)).DefaultIfEmpty(yMin).Max()
             If yMax <= yMin Then yMax = yMin + 1
             Dim plot As New Rectangle(30, 10, ClientSize.Width - 40, ClientSize.Height - 45)
             If plot.Width <= 0 OrElse plot.Height <= 0 Then Return
@@ -198,7 +199,7 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
                     g.DrawLine(grid, plot.Left, toY(y), plot.Right, toY(y))
                     g.DrawString(y.ToString(), font, yText, 0, toY(y) - font.Height / 2.0F)
                 Next
-                Dim labelled = inArea.SelectMany(Function(s) s.Points).Where(Function(p) p.AxisLabel <> "").GroupBy(Function(p) p.XValue)
+                Dim labelled = points.Where(Function(p) p.AxisLabel <> "").GroupBy(Function(p) p.XValue)
                 For Each p In labelled.Select(Function(group) group.First())
                     Dim size = g.MeasureString(p.AxisLabel, font)
                     g.DrawString(p.AxisLabel, font, xText, toX(p.XValue) - size.Width / 2, plot.Bottom + 3 + If(CInt(p.XValue) Mod 2 = 0, size.Height, 0))
@@ -211,8 +212,8 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
 
             For Each s In inArea
                 ' A point below the Y minimum is hidden.
-                Dim shown = s.Points.Where(Function(p) p.YValues(0) >= yMin).Select(Function(p) New PointF(toX(p.XValue), toY(p.YValues(0)))).ToArray()
-                Dim values = s.Points.Where(Function(p) p.YValues(0) >= yMin).Select(Function(p) p.YValues(0)).ToArray()
+                Dim visible = s.Points.Where(Function(p) p.YValues(0) >= yMin).ToArray()
+                Dim shown = visible.Select(Function(p) New PointF(toX(p.XValue), toY(p.YValues(0)))).ToArray()
                 Using line As New Pen(s.Color, s.BorderWidth), marker As New SolidBrush(s.Color)
                     If s.ChartType = SeriesChartType.Line AndAlso shown.Length > 1 Then
                         g.DrawLines(line, shown)
@@ -225,7 +226,7 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
                 If Not s.IsValueShownAsLabel Then Continue For
                 Using label As New SolidBrush(s.LabelForeColor), labelBack As New SolidBrush(s.LabelBackColor)
                     For i = 0 To shown.Length - 1
-                        Dim text = values(i).ToString()
+                        Dim text = visible(i).YValues(0).ToString()
                         Dim size = g.MeasureString(text, s.Font)
                         Dim place As New RectangleF(shown(i).X - size.Width / 2, shown(i).Y - size.Height - 4, size.Width, size.Height)
                         ' Below the point where there is no room above it.
