@@ -15,7 +15,7 @@ Module Program
             Return 2
         End If
         Dim rpm = CInt(args(1))
-        Dim status As Byte() = {AscW("s"c), CByte(rpm And 255), CByte(rpm >> 8), CByte(args(3)), CByte(args(4)), CByte(args(2)), 10}
+        Dim status As Byte() = {CByte(rpm And 255), CByte(rpm >> 8), CByte(args(3)), CByte(args(4)), CByte(args(2))}
         Dim settings(11) As Byte
         Dim curve(20) As Byte
         Using port As New SerialPort(args(0), 38400)
@@ -25,7 +25,7 @@ Module Program
                 Select Case ChrW(port.ReadByte())
                     Case "S"c
                         port.ReadByte()
-                        port.Write(status, 0, status.Length)
+                        Reply(port, "s"c, status)
                     Case "W"c
                         ReadData(port, settings)
                     Case "R"c
