@@ -22,12 +22,13 @@ Public Class Form1
     Dim foco As Integer
     ''' <summary>
     ''' 100 or more means no write is pending and a readback shows "Lectura OK". Button3 sets it to
-    ''' 0, and each mismatching field in the next 'r' frame adds 1.
+    ''' 0, each mismatching field in the next 'r' frame adds 1, and that frame then sets it back to
+    ''' 100.
     ''' </summary>
     Dim res_ok As Integer = 100
     ''' <summary>
     ''' Same scheme for the curve: Button2 sets it to 0, and the next 'd' frame adds 1 per point
-    ''' that differs.
+    ''' that differs and then sets it back to 100.
     ''' </summary>
     Dim res_tabla_ok As Integer = 100
     Dim tx_tiempo As Integer
@@ -174,6 +175,7 @@ Public Class Form1
                             If res_tabla_ok >= 100 Then
                                 Label3.Text = "Lectura OK"
                             End If
+                            res_tabla_ok = 100
 
                         End If
                         ' 's' + 5 bytes + LF = 7. Bytes 1-2 are RPM, and byte 5 goes to the
@@ -205,25 +207,25 @@ Public Class Form1
                         If bytes.Length = 14 And Chr(bytes.ToList(0)) = "r" Then
                             rx_ok(1) = True
                             entrada = ""
-                            If CDbl(TextBox1.Text) <> CInt("&H" + Hex(bytes.ToList(2)) + Hex(bytes.ToList(1)).PadLeft(2, "0"c)) Then
+                            If Val(TextBox1.Text) <> CInt("&H" + Hex(bytes.ToList(2)) + Hex(bytes.ToList(1)).PadLeft(2, "0"c)) Then
                                 res_ok += 1
                                 TextBox1.ForeColor = Color.Red
                             Else
                                 TextBox1.ForeColor = Color.Black
                             End If
-                            If CDbl(TextBox2.Text) <> CInt("&H" + Hex(bytes.ToList(4)) + Hex(bytes.ToList(3)).PadLeft(2, "0"c)) Then
+                            If Val(TextBox2.Text) <> CInt("&H" + Hex(bytes.ToList(4)) + Hex(bytes.ToList(3)).PadLeft(2, "0"c)) Then
                                 res_ok += 1
                                 TextBox2.ForeColor = Color.Red
                             Else
                                 TextBox2.ForeColor = Color.Black
                             End If
-                            If CDbl(TextBox3.Text) <> CInt("&H" + Hex(bytes.ToList(5))) Then
+                            If Val(TextBox3.Text) <> CInt("&H" + Hex(bytes.ToList(5))) Then
                                 res_ok += 1
                                 TextBox3.ForeColor = Color.Red
                             Else
                                 TextBox3.ForeColor = Color.Black
                             End If
-                            If CDbl(TextBox4.Text) <> CInt("&H" + Hex(bytes.ToList(7))) Then
+                            If Val(TextBox4.Text) <> CInt("&H" + Hex(bytes.ToList(7))) Then
                                 res_ok += 1
                                 TextBox4.ForeColor = Color.Red
                             Else
@@ -279,6 +281,8 @@ Public Class Form1
                                 ComboBox5.ForeColor = Color.Black
                                 ComboBox6.ForeColor = Color.Black
                             End If
+                            ' The write is checked once; later readbacks are plain reads.
+                            res_ok = 100
                             TextBox1.Text = CStr(CInt("&H" + Hex(bytes.ToList(2)) + Hex(bytes.ToList(1)).PadLeft(2, "0"c)))
                             TextBox2.Text = CStr(CInt("&H" + Hex(bytes.ToList(4)) + Hex(bytes.ToList(3)).PadLeft(2, "0"c)))
                             TextBox3.Text = CStr(CInt("&H" + Hex(bytes.ToList(5))))
@@ -329,10 +333,10 @@ Public Class Form1
         Dim r1 As String
         If SerialPort1.IsOpen Then
 
-            Dim RPM_des As Integer = CInt(TextBox1.Text)
-            Dim RPM_asc As Integer = CInt(TextBox2.Text)
-            Dim avance_asc As Integer = CInt(TextBox3.Text)
-            Dim num_cil As Integer = CInt(TextBox4.Text)
+            Dim RPM_des As Integer = CInt(Val(TextBox1.Text))
+            Dim RPM_asc As Integer = CInt(Val(TextBox2.Text))
+            Dim avance_asc As Integer = CInt(Val(TextBox3.Text))
+            Dim num_cil As Integer = CInt(Val(TextBox4.Text))
             Dim largador1 As Integer = ComboBox2.SelectedIndex
             Dim atraso_noX As Integer = ComboBox3.SelectedIndex
             Dim PMS As Integer = ComboBox4.SelectedIndex
@@ -411,10 +415,10 @@ Public Class Form1
         ' closed, Timer2 stays off until Button1 reconnects.
         Timer2.Enabled = False
         ' Clamped before sending so that retard and cylinder count fit the module's range.
-        If CDbl(TextBox3.Text) > 29 Then
+        If Val(TextBox3.Text) > 29 Then
             TextBox3.Text = CStr(29)
         End If
-        If CDbl(TextBox4.Text) > 8 Then
+        If Val(TextBox4.Text) > 8 Then
             TextBox4.Text = CStr(8)
         End If
         If SerialPort1.IsOpen Then

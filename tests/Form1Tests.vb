@@ -130,6 +130,8 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub ReadSettings_FillsFieldsWithoutMarks()
+        ' A box left empty is filled like the others.
+        form.TextBox2.Text = ""
         Connect()
         Answer("R", &H88, &H13, &HAC, &HD, 12, 16, 6, 1, 0, 1, 0, 1)
         Await(Function() form.respuesta.Text <> "")
@@ -158,7 +160,11 @@ Public Class Form1Tests
 
         Assert.Equal("Escritura OK", Readback("R", settings, form.respuesta))
 
+        ' A box left empty doesn't stop the write.
+        form.TextBox2.Text = ""
         form.Button3.PerformClick()
+        settings(2) = 0
+        settings(3) = 0
         settings(4) = 20
         Assert.Equal("Escritura ERROR", Readback("R", settings, form.respuesta))
         Assert.Equal({Color.Red, Color.Black}, {form.TextBox3.ForeColor, form.TextBox1.ForeColor})
