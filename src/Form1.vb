@@ -160,10 +160,10 @@ Public Class Form1
                             For i = 1 To 21
                                 ' Compares before overwriting, so a mismatch is counted against
                                 ' what Button2 sent.
-                                If yValues(i - 1) <> CInt("&H" + Hex(bytes(i))) Then
+                                If yValues(i - 1) <> bytes(i) Then
                                     res_tabla_ok += 1
                                 End If
-                                yValues(i - 1) = CInt("&H" + Hex(bytes(i)))
+                                yValues(i - 1) = bytes(i)
                             Next i
                             Chart1.Series("Series1").Points.DataBindXY(xValues, yValues)
                             If res_tabla_ok = 0 Then
@@ -182,19 +182,17 @@ Public Class Form1
                         ' temperature label.
                         If bytes.Length = 7 And Chr(bytes(0)) = "s" Then
                             entrada = ""
-                            Label1.Text = CStr(CInt("&H" + Hex(bytes(3))))
-                            ' High byte then low byte, with the low byte padded to 2 hex digits.
-                            ' For example, 0x19 and 0x64 give "&H1964" = 6500. Without the
-                            ' padding, 0x19 and 0x05 would read as 0x195.
-                            rpm.Text = CStr(CInt("&H" + Hex(bytes(2)) + Hex(bytes(1)).PadLeft(2, "0"c)))
-                            Label6.Text = CStr(CInt("&H" + Hex(bytes(5))))
+                            Label1.Text = CStr(bytes(3))
+                            ' Byte 2 is the high byte and byte 1 the low byte: 0x19 and 0x64 give 6500.
+                            rpm.Text = CStr(bytes(2) * 256 + bytes(1))
+                            Label6.Text = CStr(bytes(5))
 
-                            If CInt("&H" + Hex(bytes(4))) = 255 Then
+                            If bytes(4) = 255 Then
                                 ComboBox2.BackColor = Color.Red
                             Else
                                 ComboBox2.BackColor = Color.White
                             End If
-                            If CInt("&H" + Hex(bytes(3))) = 255 Then
+                            If bytes(3) = 255 Then
                                 ComboBox3.BackColor = Color.Red
                             Else
                                 ComboBox3.BackColor = Color.White
@@ -207,55 +205,55 @@ Public Class Form1
                         If bytes.Length = 14 And Chr(bytes(0)) = "r" Then
                             rx_ok(1) = True
                             entrada = ""
-                            If Val(TextBox1.Text) <> CInt("&H" + Hex(bytes(2)) + Hex(bytes(1)).PadLeft(2, "0"c)) Then
+                            If Val(TextBox1.Text) <> bytes(2) * 256 + bytes(1) Then
                                 res_ok += 1
                                 TextBox1.ForeColor = Color.Red
                             Else
                                 TextBox1.ForeColor = Color.Black
                             End If
-                            If Val(TextBox2.Text) <> CInt("&H" + Hex(bytes(4)) + Hex(bytes(3)).PadLeft(2, "0"c)) Then
+                            If Val(TextBox2.Text) <> bytes(4) * 256 + bytes(3) Then
                                 res_ok += 1
                                 TextBox2.ForeColor = Color.Red
                             Else
                                 TextBox2.ForeColor = Color.Black
                             End If
-                            If Val(TextBox3.Text) <> CInt("&H" + Hex(bytes(5))) Then
+                            If Val(TextBox3.Text) <> bytes(5) Then
                                 res_ok += 1
                                 TextBox3.ForeColor = Color.Red
                             Else
                                 TextBox3.ForeColor = Color.Black
                             End If
-                            If Val(TextBox4.Text) <> CInt("&H" + Hex(bytes(7))) Then
+                            If Val(TextBox4.Text) <> bytes(7) Then
                                 res_ok += 1
                                 TextBox4.ForeColor = Color.Red
                             Else
                                 TextBox4.ForeColor = Color.Black
                             End If
-                            If CInt("&H" + Hex(bytes(8))) <> ComboBox2.SelectedIndex Then
+                            If bytes(8) <> ComboBox2.SelectedIndex Then
                                 res_ok += 1
                                 ComboBox2.ForeColor = Color.Red
                             Else
                                 ComboBox2.ForeColor = Color.Black
                             End If
-                            If CInt("&H" + Hex(bytes(9))) <> ComboBox3.SelectedIndex Then
+                            If bytes(9) <> ComboBox3.SelectedIndex Then
                                 res_ok += 1
                                 ComboBox3.ForeColor = Color.Red
                             Else
                                 ComboBox3.ForeColor = Color.Black
                             End If
-                            If CInt("&H" + Hex(bytes(10))) <> ComboBox4.SelectedIndex Then
+                            If bytes(10) <> ComboBox4.SelectedIndex Then
                                 res_ok += 1
                                 ComboBox4.ForeColor = Color.Red
                             Else
                                 ComboBox4.ForeColor = Color.Black
                             End If
-                            If CInt("&H" + Hex(bytes(11))) <> ComboBox5.SelectedIndex Then
+                            If bytes(11) <> ComboBox5.SelectedIndex Then
                                 res_ok += 1
                                 ComboBox5.ForeColor = Color.Red
                             Else
                                 ComboBox5.ForeColor = Color.Black
                             End If
-                            If CInt("&H" + Hex(bytes(12))) <> ComboBox6.SelectedIndex Then
+                            If bytes(12) <> ComboBox6.SelectedIndex Then
                                 res_ok += 1
                                 ComboBox6.ForeColor = Color.Red
                             Else
@@ -283,33 +281,33 @@ Public Class Form1
                             End If
                             ' The write is checked once; later readbacks are plain reads.
                             res_ok = 100
-                            TextBox1.Text = CStr(CInt("&H" + Hex(bytes(2)) + Hex(bytes(1)).PadLeft(2, "0"c)))
-                            TextBox2.Text = CStr(CInt("&H" + Hex(bytes(4)) + Hex(bytes(3)).PadLeft(2, "0"c)))
-                            TextBox3.Text = CStr(CInt("&H" + Hex(bytes(5))))
-                            TextBox4.Text = CStr(CInt("&H" + Hex(bytes(7))))
+                            TextBox1.Text = CStr(bytes(2) * 256 + bytes(1))
+                            TextBox2.Text = CStr(bytes(4) * 256 + bytes(3))
+                            TextBox3.Text = CStr(bytes(5))
+                            TextBox4.Text = CStr(bytes(7))
 
 
-                            If CInt("&H" + Hex(bytes(8))) = 1 Then
+                            If bytes(8) = 1 Then
                                 ComboBox2.SelectedIndex = 1
                             Else
                                 ComboBox2.SelectedIndex = 0
                             End If
-                            If CInt("&H" + Hex(bytes(9))) = 1 Then
+                            If bytes(9) = 1 Then
                                 ComboBox3.SelectedIndex = 1
                             Else
                                 ComboBox3.SelectedIndex = 0
                             End If
-                            If CInt("&H" + Hex(bytes(10))) = 1 Then
+                            If bytes(10) = 1 Then
                                 ComboBox4.SelectedIndex = 1
                             Else
                                 ComboBox4.SelectedIndex = 0
                             End If
-                            If CInt("&H" + Hex(bytes(11))) = 1 Then
+                            If bytes(11) = 1 Then
                                 ComboBox5.SelectedIndex = 1
                             Else
                                 ComboBox5.SelectedIndex = 0
                             End If
-                            If CInt("&H" + Hex(bytes(12))) = 1 Then
+                            If bytes(12) = 1 Then
                                 ComboBox6.SelectedIndex = 1
                             Else
                                 ComboBox6.SelectedIndex = 0
