@@ -121,7 +121,7 @@ Public Class Form1Tests
         Await(Function() form.rpm.Text = "5000")
         Assert.Equal({"5000", "37"}, {form.rpm.Text, form.Label6.Text})
         Assert.Equal({Color.White, Color.Red}, {form.ComboBox2.BackColor, form.ComboBox3.BackColor})
-        ' &H190A = 6410: its low byte is LF, and pads to "0A".
+        ' &H190A = 6410: its low byte is LF, and below &H10.
         Answer("S", &HA, &H19, 0, 255, 41)
         Await(Function() form.rpm.Text = "6410")
         Assert.Equal({"6410", "41"}, {form.rpm.Text, form.Label6.Text})
